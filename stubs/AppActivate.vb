@@ -4,8 +4,9 @@
 Module AppActivateStub
 
     Public Sub AppActivate(Title As String)
-        Dim Ids As String = Xdotool("search --name ""^" & System.Text.RegularExpressions.Regex.Escape(Title) & "$""")
-        Dim Id As String = Ids.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault
+        ' xdotool's own name search misses non-ASCII titles, so each shown window's name is compared.
+        Dim Ids As String() = Xdotool("search --onlyvisible --name .").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        Dim Id As String = Ids.FirstOrDefault(Function(w) Xdotool("getwindowname " & w).TrimEnd(vbLf) = Title)
         If Id Is Nothing Then Throw New ArgumentException("Process '" & Title & "' was not found.")
         Xdotool("windowactivate " & Id)
         Xdotool("windowfocus " & Id)
