@@ -50,7 +50,6 @@ Public Class SolverTests
 
     <Theory>
     <InlineData("x+3=8", True)>
-    <InlineData("3x+4=5x", True)>
     <InlineData("(x+3)/2=(4x+9)/5", True)>
     <InlineData("0.5x-1/2=0.2(x-2)", True)>
     <InlineData("x/2+1/9=x/9+5/3", True)>

@@ -1,6 +1,3 @@
-Option Strict On
-Option Explicit On
-
 Namespace My
 
     ' The window position of FormMain, kept between runs (see Settings.settings).
