@@ -8,6 +8,7 @@ Public Class AlgebraTests
     <InlineData("2(x-3)=4", "+2(+1x-3)=+4")>
     <InlineData("x/2+1/9=x/9+5/3", "+1/2x+1/9=+1/9x+5/3")>
     <InlineData("-(x+3)/2=-x", "-1(+1x+3)/2=-1x")>
+    <InlineData("2x-/3(x+1)=5", "+2x-1/3(+1x+1)=+5")>
     <InlineData("+1x+3=+8", "+1x+3=+8")>
     Public Sub RestoreWritesTheFullForm(Fm As String, Full As String)
         MathMethodsBasic.Restore(Fm)
