@@ -170,9 +170,7 @@ Public Module MathMethodsBasic
     End Function
 
     Private Function FromRational(Nu As Long, De As Long, Kind As Integer) As String
-        If De = 0 Then Throw New DivideByZeroException()
         Dim G As Long = GcdL(Nu, De)
-        If G = 0 Then G = 1
         Nu \= G : De \= G
         If De < 0 Then Nu = -Nu : De = -De
         Dim Sign As String = If(Nu < 0, "-", "+")
