@@ -658,6 +658,7 @@ L0:     '***** エラーのあと *****
             VSBProcess.Enabled = True                 ' ***** 移動　有り *****
             VSBProcess.Value = VSBProcess.Maximum
         Else
+            OY = 0
             VSBProcess.Enabled = False                 ' ***** 移動　有り *****
         End If
     End Sub
