@@ -12,7 +12,7 @@ Module AppActivateStub
         Xdotool("windowfocus " & Id)
     End Sub
 
-    Private Function Xdotool(Args As String) As String
+    Friend Function Xdotool(Args As String) As String
         Dim Psi As New Diagnostics.ProcessStartInfo("xdotool", Args) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         Using P As Diagnostics.Process = Diagnostics.Process.Start(Psi)
             Dim Output As String = P.StandardOutput.ReadToEnd
