@@ -41,4 +41,82 @@ Public Class FormTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AShortSolutionAfterALongOneIsDrawnFromItsTop()
+        LEQ.My.MyProject.Forms.FormChoice.Course = "Challenge"
+        Dim F As FormMain = LEQ.My.MyProject.Forms.FormMain
+        F.Show()
+        Dim ShowAll = Sub(Eq As String)
+                          F.TxtEq.Text = Eq
+                          GetType(FormMain).GetMethod("TxtEq_PreviewKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {F.TxtEq, New PreviewKeyDownEventArgs(Keys.F1)})
+                      End Sub
+        Dim OY = Function() CSng(GetType(FormMain).GetField("OY", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F))
+        ShowAll("0.5x-1/2=0.2(x-2)")
+        Assert.True(F.VSBProcess.Enabled)
+        Assert.True(OY() < 0)
+        F.もう一度AToolStripMenuItem.PerformClick()
+        ShowAll("2x+3(x-4)=8")
+        Assert.False(F.VSBProcess.Enabled)
+        Assert.Equal(0, OY())
+        F.Close()
+        LEQ.My.MyProject.Forms.FormChoice.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheManualOpensInTheBrowser()
+        Dim Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        IO.Directory.CreateDirectory(Dir)
+        IO.File.WriteAllText(IO.Path.Combine(Dir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & Dir & "/opened""" & vbLf)
+        System.Diagnostics.Process.Start("chmod", "+x " & Dir & "/xdg-open").WaitForExit()
+        Dim Path As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", Dir & ":" & Path)
+        Try
+            LEQ.My.MyProject.Forms.FormChoice.Course = "Challenge"
+            Dim F As FormMain = LEQ.My.MyProject.Forms.FormMain
+            F.Show()
+            F.操作説明MToolStripMenuItem.PerformClick()
+            Dim Opened As String = IO.Path.Combine(Dir, "opened")
+            Dim Until As Date = Now.AddSeconds(10)
+            While Not IO.File.Exists(Opened) AndAlso Now < Until
+                Threading.Thread.Sleep(100)
+            End While
+            Dim Page As String = IO.File.ReadAllText(Opened).TrimEnd(vbLf)
+            Assert.Equal(Application.StartupPath & "/Parts/index.html", Page)
+            Assert.True(IO.File.Exists(Page))
+            Assert.True(F.Visible)
+            F.Close()
+            LEQ.My.MyProject.Forms.FormChoice.Close()
+        Finally
+            Environment.SetEnvironmentVariable("PATH", Path)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheSoftwareKeyboardTypesIntoTheMainWindow()
+        LEQ.My.MyProject.Forms.FormChoice.Course = "Challenge"
+        Dim F As FormMain = LEQ.My.MyProject.Forms.FormMain
+        Dim Typed As String = Nothing, Started As Boolean
+        ' Enter reaches the accept button only through a running message loop.
+        Using K As New SKLinear.Form1, T As New Timer With {.Interval = 1000}
+            Dim Presses As New Queue(Of String)({"2", "x", "＋", "=", "4", "←", "←", "BS", "⏎"})
+            AddHandler T.Tick, Sub()
+                                   If Presses.Count = 1 Then Typed = F.TxtEq.Text
+                                   If Presses.Count = 0 Then
+                                       Started = Not F.BtnStart.Enabled AndAlso F.BtnNext.Enabled
+                                       T.Stop()
+                                       F.Close()
+                                   Else
+                                       Dim Key As String = Presses.Dequeue
+                                       Dim Btn As Button = K.Controls.Cast(Of Button).First(Function(b) b.Text = Key)
+                                       GetType(SKLinear.Form1).GetMethod("Btn_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(K, {Btn, EventArgs.Empty})
+                                   End If
+                               End Sub
+            AddHandler F.Shown, Sub() T.Start()
+            Application.Run(F)
+        End Using
+        LEQ.My.MyProject.Forms.FormChoice.Close()
+        Assert.Equal("2x=4", Typed)
+        Assert.True(Started)
+    End Sub
+
 End Class
