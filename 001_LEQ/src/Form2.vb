@@ -16,10 +16,10 @@ Public Class Form2
         Dim eqList As New List(Of String)
         Dim AnswerList As New List(Of String)
         For Each l In csv1
-            ' Only fields 0 and 1 are used, so every line needs at least one comma.
+            ' Only fields 0 and 1 are used; a line with no comma has no expected answer.
             Dim s() As String = l.Split(","c)
             eqList.Add(s(0))
-            AnswerList.Add(s(1))
+            AnswerList.Add(If(s.Length > 1, s(1), ""))
         Next
 
         DataGridView1.ReadOnly = True
@@ -62,6 +62,7 @@ Public Class Form2
                 Catch ex As Exception
                     r(2) = "✕"
                     r(3) = ""
+                    r(4) = AnswerList(idx)
                 End Try
 
             Else

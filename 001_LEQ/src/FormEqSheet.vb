@@ -40,8 +40,8 @@ Public Class FormEqSheet
         Dim px As Integer = locX
         Dim py As Integer = locY
         Dim i1 As Integer = 0
-        For Each item In Fm
-            Dim i = Fm.IndexOf(item)
+        For i As Integer = 0 To Fm.Count - 1
+            Dim item As String = Fm(i)
             ' Labels show a full-width minus, and a click copies the text as shown.
             lbl(i).Text = item.Replace("-", "－")
             lbl(i).Location = New Point(px, py)

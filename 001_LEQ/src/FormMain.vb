@@ -164,8 +164,6 @@ Public Class FormMain
         End With
 
         '*****【分数計算】ここからここに追加  ******************************************************************************
-        LblQNumber.Location = New Point(PicProcess.Location.X + PicProcess.Width - LblQNumber.Width, PicProcess.Location.Y - LblQNumber.Height)
-
         If Course = "Challenge" Then
             ' 講座によってテキストエリアに文字入れるかどうか
             LblQNumber.Visible = False
@@ -184,6 +182,7 @@ Public Class FormMain
             .TabStop = False
             .BackColor = SystemColors.Window
         End With
+        LblQNumber.Location = New Point(PicProcess.Location.X + PicProcess.Width - LblQNumber.Width, PicProcess.Location.Y - LblQNumber.Height)
 
         With VSBProcess
             .Parent = PicProcess
@@ -375,6 +374,7 @@ Public Class FormMain
             ProcessData = BPD.Result
             Permit = True
             PicProcess.Invalidate()
+            SetVSBProcess()
 
             ' ***** 解答処理を進める *****
             Dim LEQ As New LinearEq(EqStr)
@@ -528,6 +528,7 @@ L0:     '***** エラーのあと *****
 
         PT.Dispose()
         MyFont.Dispose()
+        Fnt.Dispose()
 
     End Sub
 
@@ -615,6 +616,7 @@ L0:     '***** エラーのあと *****
         Next
         PT.Dispose()
         MyFont.Dispose()
+        Fnt.Dispose()
 
     End Sub
 
@@ -670,11 +672,13 @@ L0:     '***** エラーのあと *****
     ' ***** 機能説明  無し                                                    *****
     '#############################################################################
     Private Sub SetVSBAdvice()
-        ' Unlike SetVSBProcess, this leaves OYAdvice and the bar position as they were.
+        ' Unlike SetVSBProcess, this leaves OYAdvice and the bar position as they were while the
+        ' advice is taller than the box; advice that fits is drawn from its top.
         MaxOYAdvice = PicAdvice.Height - GetWorldHeight(AdviceData)
         If MaxOYAdvice < 0 Then
             VSBAdvice.Enabled = True                 ' ***** 移動　有り *****
         Else
+            OYAdvice = 0
             VSBAdvice.Enabled = False                 ' ***** 移動　有り *****
         End If
     End Sub
@@ -1040,6 +1044,7 @@ L0:     '***** エラーのあと *****
     Private Sub CorrectAnswerHandling()
 
         BtnJudge.Enabled = False
+        BtnThrough.Enabled = False
         BtnNext.Enabled = True
         BtnNext.Select()
 
@@ -1049,10 +1054,11 @@ L0:     '***** エラーのあと *****
 
         '***** アドバイス部をクリア *****
         Advice.Clear()
+        AdviceData.Clear()
         PicAdvice.Invalidate()
 
         ' ***** 解き方データの `答` 行の `空行` を入れた行を削除 *****
-        Process.Remove(Process.Last)
+        Process.RemoveAt(Process.Count - 1)
         ' ***** 解き方データに正答を入れ解き方データボックスに表示する為にペイントデータに変換 *****
         Process.Add(Space(3) & RightAns(Odr))
         Dim BPD As New BuildPaintData(Process, PicProcess)

@@ -124,8 +124,8 @@ Public Class IsOKAsFormula
         'で表すことが出来る。要素の範囲を狭めれば、必ず可換な2文字を省ける
 
         regex = New Regex("[=)+*÷./²³⁴⁵⁶⁷⁸⁹]")
-        ' Fm must not be empty here, as Substring(0, 1) throws on an empty string.
-        Dim first As String = Fm.Substring(0, 1)
+        ' An empty Fm has no first or last character to report; IsLinear rejects it later.
+        Dim first As String = Left(Fm, 1)
         If regex.IsMatch(first) Then
             Dim match As Match = regex.Match(first)
             IsCorrect = False
@@ -133,7 +133,7 @@ Public Class IsOKAsFormula
         End If
 
         regex = New Regex("[-+*÷=(./]")
-        Dim last As String = Fm.Substring(Fm.Length - 1, 1)
+        Dim last As String = Right(Fm, 1)
         If regex.IsMatch(last) Then
             Dim match As Match = regex.Match(last)
             IsCorrect = False
@@ -194,9 +194,9 @@ Public Class IsOKAsFormula
                 '符号で始まっている場合、または符号が2つ以上ある場合は不適切
                 If IsThereVars(Fm3) Then
                     ' With a letter inside, accepted forms are "(-...)", a term then a sign as in
-                    ' "(2x+1)", or only digits 1-9, letters and superscripts as in "(2x²)"; "(+x)"
-                    ' fails.
-                    regex = New Regex("^\(\-.+\)$|^\([^-+].*[-+].+\)$|^\([-+]\d+\)$|^\([1-9a-z²³⁴⁵⁶⁷⁸⁹]+\)$")
+                    ' "(2x+1)", or only digits, points, letters and superscripts as in "(2x²)" or
+                    ' "(10x)"; "(+x)" fails.
+                    regex = New Regex("^\(\-.+\)$|^\([^-+].*[-+].+\)$|^\([-+]\d+\)$|^\([0-9a-z.²³⁴⁵⁶⁷⁸⁹]+\)$")
                     If Not regex.IsMatch(Fm3) Then
                         IsCorrect = False
                         ErrorMessage.Add("「" + Fm3 + "」が不適切です。")

@@ -20,6 +20,7 @@ Public Class FormTests
         F.TxtMyAns.Text = "x=8-3"
         F.BtnJudge.PerformClick()
         Assert.False(F.BtnJudge.Enabled)
+        Assert.False(F.BtnThrough.Enabled)
         F.BtnNext.PerformClick()
         F.BtnThrough.PerformClick()
         Assert.Equal("スルー(0)", F.BtnThrough.Text)
@@ -55,11 +56,40 @@ Public Class FormTests
         Assert.True(F.VSBProcess.Enabled)
         Assert.True(OY() < 0)
         F.もう一度AToolStripMenuItem.PerformClick()
+        F.TxtEq.Text = "x+3=8"
+        F.BtnStart.PerformClick()
+        Assert.False(F.VSBProcess.Enabled)
+        Assert.Equal(0, OY())
+        ShowAll("0.5x-1/2=0.2(x-2)")
+        F.もう一度AToolStripMenuItem.PerformClick()
         ShowAll("2x+3(x-4)=8")
         Assert.False(F.VSBProcess.Enabled)
         Assert.Equal(0, OY())
         F.Close()
         LEQ.My.MyProject.Forms.FormChoice.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheProblemSheetShowsEveryProblemAndCopiesTheClickedOne()
+        Dim SheetFile As String = Application.StartupPath & "/Parts/Eq1Sheet.txt"
+        Dim Shipped As String = IO.File.ReadAllText(SheetFile)
+        IO.File.WriteAllText(SheetFile, "3x=12" & vbLf & "x+4=-2" & vbLf & "3x=12" & vbLf)
+        Try
+            LEQ.My.MyProject.Forms.FormChoice.Course = "Challenge"
+            Dim F As FormMain = LEQ.My.MyProject.Forms.FormMain
+            F.Show()
+            F.問題シートPToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            Dim Labels = LEQ.My.MyProject.Forms.FormEqSheet.Controls.OfType(Of Label).ToList
+            Assert.Equal({"3x=12", "x+4=－2", "3x=12"}, Labels.Select(Function(l) l.Text))
+            Assert.Equal(3, Labels.Select(Function(l) l.Top).Distinct.Count)
+            GetType(FormEqSheet).GetMethod("lbl_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(LEQ.My.MyProject.Forms.FormEqSheet, {Labels(1), EventArgs.Empty})
+            Assert.Equal("x+4=－2", F.TxtEq.Text)
+            F.Close()
+            LEQ.My.MyProject.Forms.FormChoice.Close()
+        Finally
+            IO.File.WriteAllText(SheetFile, Shipped)
+        End Try
     End Sub
 
     <Fact>

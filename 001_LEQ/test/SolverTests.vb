@@ -64,6 +64,12 @@ Public Class SolverTests
         Assert.Equal(Linear, New IsLinear(Eq).ResultIsLinear)
     End Sub
 
+    <Fact>
+    Public Sub AnEmptyEquationIsLeftForIsLinearToReject()
+        Assert.True(New IsOKAsFormula("").ResultIsCorrect)
+        Assert.False(New IsLinear("").ResultIsLinear)
+    End Sub
+
     <Theory>
     <InlineData("Basic", 10)>
     <InlineData("Standard", 5)>
