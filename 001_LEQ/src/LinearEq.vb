@@ -31,9 +31,6 @@ Public Class LinearEq
     End Function
 #End Region
     Private Sub Main(Fm As String)
-        'バックアップ保管場所
-        Dim Tmp() As String = {"", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}
-
         MathMethodsBasic.Restore(Fm)
         MathMethodsBasic.TakeApart(Fm)
         Dim E() As String = MathMethodsBasic.Element
@@ -90,20 +87,19 @@ Public Class LinearEq
     End Sub
     Private Sub NumeratorPolynomial(ByRef Fm As String)
         Do While Fm.Contains(")/")
-            Dim OP As Integer = Fm.IndexOf(")/")
+            Dim CP As Integer = Fm.IndexOf(")/")
             ' Every ")/" needs an earlier "("; the denominator runs to the next "-", "+" or "=",
             ' or to the end.
-            Dim CP As Integer = Fm.LastIndexOf("(", OP)
-            Dim Sep As Integer = Fm.IndexOfAny("-+=".ToCharArray, OP)
+            Dim OP As Integer = Fm.LastIndexOf("(", CP)
+            Dim Sep As Integer = Fm.IndexOfAny("-+=".ToCharArray, CP)
             If Sep = -1 Then Sep = Fm.Length
-            Dim BeforeBracket As String = Fm.Substring(CP, OP - CP + 1)
-            Dim AfterBracket As String = Fm.Substring(OP + 1, Sep - OP - 1)
-            Dim BeforeNume As String = Fm.Substring(0, CP)
+            Dim Numerator As String = Fm.Substring(OP, CP - OP + 1)
+            Dim Denominator As String = Fm.Substring(CP + 1, Sep - CP - 1)
+            Dim BeforeNume As String = Fm.Substring(0, OP)
             Dim AfterNume As String = Fm.Substring(Sep)
             ' Moves "/denominator" in front of its bracket, e.g. "2x-(x+1)/3=5" becomes
             ' "2x-/3(x+1)=5"; each pass removes one ")/", so the loop ends.
-            Dim Noodles As String = AfterBracket & BeforeBracket
-            Fm = BeforeNume & Noodles & AfterNume
+            Fm = BeforeNume & Denominator & Numerator & AfterNume
         Loop
         ' This flag only changes the step message in BracketAndFraction.
         IsPolynomialInNume = True
@@ -339,15 +335,13 @@ ReturnEnd:
     Private Function IsThereIntoBracket(Fm As String, Target As String) As Boolean
         Dim ListBracket As List(Of String)
         Dim CP As Integer, OP As Integer
-        Dim BeforeAfterBracket As String
         If Fm.Contains("(") Then
             ListBracket = New List(Of String)
             CP = 0
             Do Until Fm.IndexOf("(", CP) = -1
                 OP = Fm.IndexOf("(", CP)
                 CP = Fm.IndexOf(")", OP)
-                BeforeAfterBracket = Fm.Substring(OP, CP - OP + 1)
-                ListBracket.Add(BeforeAfterBracket)
+                ListBracket.Add(Fm.Substring(OP, CP - OP + 1))
             Loop
             For Each B In ListBracket
                 If B.Contains(Target) Then Return True
