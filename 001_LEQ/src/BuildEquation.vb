@@ -59,15 +59,15 @@ Public Class BuildEquation
             Next
         Next
 
-        Dim hoge As String()
+        Dim Fields As String()
         Dim Ax As String
         Dim Cx As String
 
         'リストの中にある文字列をコンマによって分離
         For Each Elem As String In EqList
-            hoge = Elem.Split(",")
-            Ax = hoge(0)
-            Cx = hoge(1)
+            Fields = Elem.Split(",")
+            Ax = Fields(0)
+            Cx = Fields(1)
         Next
 
         Dim Rand As New Random
@@ -75,9 +75,9 @@ Public Class BuildEquation
 
         'リストからランダムに一つ取得
         Dim idx As Integer = Rand.Next(0, EqList.Count)
-        hoge = EqList(idx).Split(",")
-        Ax = hoge(0)
-        Cx = hoge(1)
+        Fields = EqList(idx).Split(",")
+        Ax = Fields(0)
+        Cx = Fields(1)
         Dim Result As String = Ax & "x=" & Cx
         Equation.Add(Result)
         ' Removing the used pair keeps the three equations in this form distinct.
@@ -86,9 +86,9 @@ Public Class BuildEquation
         'Ｂの符号が正もしくは負の方程式を作成
         For i As Integer = 0 To MaxCreatedEquation - 2
             idx = Rand.Next(0, EqList.Count)
-            hoge = EqList(idx).Split(",")
-            Ax = hoge(0)
-            Cx = hoge(1)
+            Fields = EqList(idx).Split(",")
+            Ax = Fields(0)
+            Cx = Fields(1)
             Select Case Rand.Next(0, 2)
                 Case 0
                     Result = "-" & Ax & "x=" & Cx
@@ -122,9 +122,9 @@ Public Class BuildEquation
 
         'リストの中にある文字列をコンマによって分離
         For Each Elem As String In EqList
-            Dim hoge = Elem.Split(",")
-            Dim Bx = hoge(0)
-            Dim Cx = hoge(1)
+            Dim Fields = Elem.Split(",")
+            Dim Bx = Fields(0)
+            Dim Cx = Fields(1)
         Next
 
         Dim Rand As New Random
@@ -134,9 +134,9 @@ Public Class BuildEquation
         For i As Integer = 0 To EqNumber - 1
             'リストからランダムで取得
             Dim idx As Integer = Rand.Next(0, EqList.Count)
-            Dim hoge = EqList(idx).Split(",")
-            Dim Bx = hoge(0)
-            Dim Cx = hoge(1)
+            Dim Fields = EqList(idx).Split(",")
+            Dim Bx = Fields(0)
+            Dim Cx = Fields(1)
 
             Dim Result As String = "x" & SignAdd(Bx) & "=" & Cx
             Equation.Add(Result)
@@ -165,17 +165,17 @@ Public Class BuildEquation
             Next
         Next
 
-        Dim hoge As String()
+        Dim Fields As String()
         Dim Ax As String
         Dim Bx As String
         Dim Cx As String
 
         'リストの中にある文字列をコンマによって分離
         For Each Elem As String In EqList
-            hoge = Elem.Split(",")
-            Ax = hoge(0)
-            Bx = hoge(1)
-            Cx = hoge(2)
+            Fields = Elem.Split(",")
+            Ax = Fields(0)
+            Bx = Fields(1)
+            Cx = Fields(2)
         Next
 
         Dim Rand As New Random
@@ -184,10 +184,10 @@ Public Class BuildEquation
         '係数Ａが「６未満の正の整数」,「負の整数」の方程式を１つずつ作成。
         Dim SmallList = EqList.Where(Function(cs) Not (cs.StartsWith("-")) AndAlso CInt(cs.Substring(0, 1)) < 6)
         Dim idx1 As Integer = Rand.Next(0, SmallList.Count)
-        hoge = SmallList(idx1).Split(",")
-        Ax = hoge(0)
-        Bx = hoge(1)
-        Cx = hoge(2)
+        Fields = SmallList(idx1).Split(",")
+        Ax = Fields(0)
+        Bx = Fields(1)
+        Cx = Fields(2)
         Dim Result As String = Ax & "x" & SignAdd(Bx) & "=" & Cx
         Equation.Add(Result)
         ' Drops every candidate whose A has the magnitude of the first pick. A is one digit, so
@@ -199,10 +199,10 @@ Public Class BuildEquation
         ' deferred, and Count and the index each enumerate it again.
         Dim MinusList = EqList.Where(Function(cs) cs.StartsWith("-"))
         Dim idx2 As Integer = Rand.Next(0, MinusList.Count)
-        hoge = MinusList(idx2).Split(",")
-        Ax = hoge(0)
-        Bx = hoge(1)
-        Cx = hoge(2)
+        Fields = MinusList(idx2).Split(",")
+        Ax = Fields(0)
+        Bx = Fields(1)
+        Cx = Fields(2)
         Result = Ax & "x" & SignAdd(Bx) & "=" & Cx
         Equation.Add(Result)
         ' Removes only this exact negative A; each later pick does the same, so the four equations
@@ -212,10 +212,10 @@ Public Class BuildEquation
         '残りの方程式を作成
         For i As Integer = 0 To EqNumber - 3
             Dim idx4 As Integer = Rand.Next(0, EqList.Count)
-            hoge = EqList(idx4).Split(",")
-            Ax = hoge(0)
-            Bx = hoge(1)
-            Cx = hoge(2)
+            Fields = EqList(idx4).Split(",")
+            Ax = Fields(0)
+            Bx = Fields(1)
+            Cx = Fields(2)
             Result = Ax & "x" & SignAdd(Bx) & "=" & Cx
             Equation.Add(Result)
             EqList = EqList.Where(Function(cs) Not cs.StartsWith(Ax)).ToList()
@@ -252,17 +252,17 @@ Public Class BuildEquation
             Next
         Next
 
-        Dim hoge As String()
+        Dim Fields As String()
         Dim Ax As String
         Dim Bx As String
         Dim Cx As String
 
         'リストの中にある文字列をコンマによって分離
         For Each Elem As String In EqList
-            hoge = Elem.Split(",")
-            Ax = hoge(0)
-            Bx = hoge(1)
-            Cx = hoge(2)
+            Fields = Elem.Split(",")
+            Ax = Fields(0)
+            Bx = Fields(1)
+            Cx = Fields(2)
         Next
 
         Dim Rand As New Random
@@ -272,20 +272,20 @@ Public Class BuildEquation
         '係数Ａと係数ｃに差が１である方程式を１つ作成。
         Dim PositiveList = EqList.Where(Function(cs) Math.Abs(CInt(PickUp(cs, 0)) - CInt(PickUp(cs, 2))) = 1)
         Dim idx1 As Integer = Rand.Next(0, PositiveList.Count)
-        hoge = PositiveList(idx1).Split(",")
-        Ax = hoge(0)
-        Bx = hoge(1)
-        Cx = hoge(2)
+        Fields = PositiveList(idx1).Split(",")
+        Ax = Fields(0)
+        Bx = Fields(1)
+        Cx = Fields(2)
         Equation.Add(Ax & "x" & SignAdd(Bx) & "=" & Cx & "x")
 
 
         '残りの方程式を作成
         Dim NegativeList = EqList.Where(Function(cs) Math.Abs(CInt(PickUp(cs, 0)) - CInt(PickUp(cs, 2))) <> 1)
         Dim idx2 As Integer = Rand.Next(0, NegativeList.Count)
-        hoge = NegativeList(idx2).Split(",")
-        Ax = hoge(0)
-        Bx = hoge(1)
-        Cx = hoge(2)
+        Fields = NegativeList(idx2).Split(",")
+        Ax = Fields(0)
+        Bx = Fields(1)
+        Cx = Fields(2)
         Equation.Add(Ax & "x" & SignAdd(Bx) & "=" & Cx & "x")
 
 
@@ -318,7 +318,7 @@ Public Class BuildEquation
             Next
         Next
 
-        Dim hoge As String()
+        Dim Fields As String()
         Dim Ax As String
         Dim Bx As String
         Dim Cx As String
@@ -326,11 +326,11 @@ Public Class BuildEquation
 
         'リストの中にある文字列をコンマによって分離
         For Each Elem As String In EqList
-            hoge = Elem.Split(",")
-            Ax = hoge(0)
-            Bx = hoge(1)
-            Cx = hoge(2)
-            Dx = hoge(3)
+            Fields = Elem.Split(",")
+            Ax = Fields(0)
+            Bx = Fields(1)
+            Cx = Fields(2)
+            Dx = Fields(3)
 
             'この処理は指定の方がＢ(定数項)を先に移項してしまい、
             '正しい計算結果が表示されないため行う。
@@ -347,11 +347,11 @@ Public Class BuildEquation
         'Ａとｃがともに正で、Ａがｃより大きい方程式を１つ作成。
         Dim LargeList = EqList.Where(Function(cs) CInt(PickUp(cs, 0)) > 0 AndAlso CInt(PickUp(cs, 2)) > 0 AndAlso CInt(PickUp(cs, 0)) > CInt(PickUp(cs, 2)))
         Dim idx1 As Integer = Rand.Next(0, LargeList.Count)
-        hoge = LargeList(idx1).Split(",")
-        Ax = hoge(0)
-        Bx = hoge(1)
-        Cx = hoge(2)
-        Dx = hoge(3)
+        Fields = LargeList(idx1).Split(",")
+        Ax = Fields(0)
+        Bx = Fields(1)
+        Cx = Fields(2)
+        Dx = Fields(3)
         Dim Tef As String = Ax & "x" & SignAdd(Bx) & "=" & Cx & "x" & SignAdd(Dx)
         Restore(Tef)
         Tef = Make(Tef)
@@ -360,11 +360,11 @@ Public Class BuildEquation
         '残りの方程式を作成
         For i As Integer = 0 To EqNumber - 2
             Dim idx2 As Integer = Rand.Next(0, EqList.Count)
-            hoge = EqList(idx2).Split(",")
-            Ax = hoge(0)
-            Bx = hoge(1)
-            Cx = hoge(2)
-            Dx = hoge(3)
+            Fields = EqList(idx2).Split(",")
+            Ax = Fields(0)
+            Bx = Fields(1)
+            Cx = Fields(2)
+            Dx = Fields(3)
             Dim Tf As String = Ax & "x" & SignAdd(Bx) & "=" & Cx & "x" & SignAdd(Dx)
             Restore(Tf)
             Tf = Make(Tf)
@@ -433,11 +433,11 @@ Public Class BuildEquation
 
         'リストの中にある文字列をコンマによって分離
         For Each Elem As String In EqList
-            Dim hoge As String() = Elem.Split(",")
-            Dim Ax As String = hoge(0)
-            Dim Bx As String = hoge(1)
-            Dim Cx As String = hoge(2)
-            Dim Dx As String = hoge(3)
+            Dim Fields As String() = Elem.Split(",")
+            Dim Ax As String = Fields(0)
+            Dim Bx As String = Fields(1)
+            Dim Cx As String = Fields(2)
+            Dim Dx As String = Fields(3)
         Next
 
         '方程式の数
@@ -482,11 +482,11 @@ Public Class BuildEquation
 
         'リストの中にある文字列をコンマによって分離
         For Each Elem As String In EqList
-            Dim hoge As String() = Elem.Split(",")
-            Dim Ax As String = hoge(0)
-            Dim Bx As String = hoge(1)
-            Dim Cx As String = hoge(2)
-            Dim Dx As String = hoge(3)
+            Dim Fields As String() = Elem.Split(",")
+            Dim Ax As String = Fields(0)
+            Dim Bx As String = Fields(1)
+            Dim Cx As String = Fields(2)
+            Dim Dx As String = Fields(3)
         Next
 
         '方程式の数
@@ -534,12 +534,12 @@ Public Class BuildEquation
 
         'リストの中にある文字列をコンマによって分離
         For Each Elem As String In EqList
-            Dim hoge As String() = Elem.Split(",")
-            Dim Ax As String = hoge(0)
-            Dim Bx As String = hoge(1)
-            Dim Cx As String = hoge(2)
-            Dim Dx As String = hoge(3)
-            Dim Ex As String = hoge(4)
+            Dim Fields As String() = Elem.Split(",")
+            Dim Ax As String = Fields(0)
+            Dim Bx As String = Fields(1)
+            Dim Cx As String = Fields(2)
+            Dim Dx As String = Fields(3)
+            Dim Ex As String = Fields(4)
         Next
 
         Dim Rand As New Random
@@ -594,11 +594,11 @@ Public Class BuildEquation
         Dim Temp As String() = EqList(EqNumber).Split(",")
         Dim Ax As String = Temp(0)
         Dim Bx As String = Temp(1)
-        Dim ｃx As String = Temp(2)
+        Dim Cx As String = Temp(2)
         Dim Dx As String = Temp(3)
         Dim Ex As String = Temp(4)
 
-        Equation.Add(Ax & "x" & SignAdd(Bx) & "(" & ｃx & SignAdd(Dx) & "x)=" & Ex)
+        Equation.Add(Ax & "x" & SignAdd(Bx) & "(" & Cx & SignAdd(Dx) & "x)=" & Ex)
     End Sub
 
     Private Sub GetBracketEq5()
@@ -810,7 +810,7 @@ Public Class BuildEquation
         End With
 
         '係数が分数の場合
-        GetfractionEq4()
+        GetFractionEq4()
 
     End Sub
 
@@ -909,15 +909,15 @@ Public Class BuildEquation
 
         Dim Rand As New Random
         Dim EqNumber As Integer = Rand.Next(0, EqList.Count)
-        Dim temp1 As String() = EqList(EqNumber).Split(",")
-        Dim Ax1 As String = temp1(0)
-        Dim Bx1 As String = temp1(1)
-        Dim ｃx1 As String = temp1(2)
-        Dim Dx1 As String = temp1(3)
-        Dim Ex1 As String = temp1(4)
+        Dim Temp1 As String() = EqList(EqNumber).Split(",")
+        Dim Ax1 As String = Temp1(0)
+        Dim Bx1 As String = Temp1(1)
+        Dim Cx1 As String = Temp1(2)
+        Dim Dx1 As String = Temp1(3)
+        Dim Ex1 As String = Temp1(4)
         ' The first fraction's denominator is reused under the right-hand x, so A, C and E are the
         ' only denominators.
-        Equation.Add("x/" & Ax1 & SignAdd(Bx1) & "/" & ｃx1 & "=x/" & ｃx1 & SignAdd(Dx1) & "/" & Ex1)
+        Equation.Add("x/" & Ax1 & SignAdd(Bx1) & "/" & Cx1 & "=x/" & Cx1 & SignAdd(Dx1) & "/" & Ex1)
     End Sub
 
     Private Sub GetFractionEq3()
@@ -962,12 +962,12 @@ Public Class BuildEquation
         Dim Temp1 As String() = EqList(EqNumber).Split(",")
         Dim Ax1 As String = Temp1(0)
         Dim Bx1 As String = Temp1(1)
-        Dim ｃx1 As String = Temp1(2)
+        Dim Cx1 As String = Temp1(2)
         Dim Dx1 As String = Temp1(3)
-        Equation.Add("(x" & SignAdd(Ax1) & ")/" & Bx1 & "=" & ｃx1 & "/" & Dx1 & "x")
+        Equation.Add("(x" & SignAdd(Ax1) & ")/" & Bx1 & "=" & Cx1 & "/" & Dx1 & "x")
     End Sub
 
-    Private Sub GetfractionEq4()
+    Private Sub GetFractionEq4()
         '(Ｐx±Ａ)/Ｂ = (Ｑx±D)/E の形
         Dim EqList = New List(Of String)
         For P As Integer = 1 To 5
@@ -1035,7 +1035,6 @@ Public Class BuildEquation
     ''' IndexOutOfRangeException.
     ''' </summary>
     Private Function PickUp(Constant As String, n As Integer) As String
-        Dim Count = Constant.Split(",")
-        Return Count(n)
+        Return Constant.Split(",")(n)
     End Function
 End Class
