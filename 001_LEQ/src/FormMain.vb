@@ -8,10 +8,10 @@ Public Class FormMain
     Private RightAns As List(Of String)                 ' ***** 正答データテーブル各キーの内容 *****
     Private Hint As List(Of String)                     ' ***** ナビデータテーブル各キーの内容 *****
     ''' <summary>
-    ''' Help counts skips used, and Helptimes is the allowance LinearEq returns.
+    ''' Help counts skips used, and HelpTimes is the allowance LinearEq returns.
     ''' </summary>
     Private Help As Integer                             ' ***** ヘルプテーブルの処理件数 *****
-    Private Helptimes As Integer                        ' ***** ヘルプテーブルの処理件数 *****
+    Private HelpTimes As Integer                        ' ***** ヘルプテーブルの処理件数 *****
     Private Err As Boolean                              ' ***** エラーフラグ *****
 
     Private Process As New List(Of String)              ' ***** 解き方の内容 *****
@@ -68,7 +68,7 @@ Public Class FormMain
 
 
     '*****【処理する事】フォームロード時スキンを設定
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub FormMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
 
         '*****【分数計算】ここからここに追加  ******************************************************************************
@@ -383,8 +383,8 @@ Public Class FormMain
             Msg = LEQ.ResultMsg
             RightAns = LEQ.ResultRightAns
             Hint = LEQ.ResultHint
-            Helptimes = LEQ.ResultHelpTimes
-            BtnThrough.Text = "スルー(" & Helptimes & ")"
+            HelpTimes = LEQ.ResultHelpTimes
+            BtnThrough.Text = "スルー(" & HelpTimes & ")"
             ' Odr and Help restart at zero for every accepted equation, so each equation gets the
             ' full skip allowance.
             Odr = 0
@@ -761,19 +761,19 @@ L0:     '***** エラーのあと *****
         ' ***** 文字の長さ *****
         Dim Ln As Integer = Ltrs.Length
 
-        Dim NharaSmall As String = ""
+        Dim Masked As String = ""
 
         ' Answers over 10 characters show a count instead of boxes. Length 4 gives □□□□, length 12
         ' gives □…12文字, and an empty answer gives an empty string.
         If Ln > 10 Then
-            NharaSmall = "□…" & Ln.ToString & "文字"
+            Masked = "□…" & Ln.ToString & "文字"
 
         Else
             For i As Integer = 1 To Ln
-                NharaSmall &= "□"
+                Masked &= "□"
             Next
         End If
-        Return NharaSmall
+        Return Masked
     End Function
     '#############################################################################
     ' ***** 関数名    UnderLine                                               *****
@@ -788,15 +788,15 @@ L0:     '***** エラーのあと *****
         LblDmy.Text = Ltrs
         ' ***** 文字列の長さ *****
         Dim Ln As Integer = LblDmy.Width
-        Dim NharaSmall As String = ""
+        Dim Bar As String = ""
 
         While LblDmy.Width <= Ln
-            NharaSmall &= "‾"
-            LblDmy.Text = NharaSmall
+            Bar &= "‾"
+            LblDmy.Text = Bar
         End While
-        NharaSmall = NharaSmall & "‾"
+        Bar = Bar & "‾"
 
-        Return NharaSmall
+        Return Bar
 
 
     End Function
@@ -822,9 +822,7 @@ L0:     '***** エラーのあと *****
 
 
         '***** 【キーボードショートカット】中項目に表示 htmlを開く処理
-        Dim CurDir As String = Application.StartupPath & "\Parts\index.html"    'カレントディレクトリ取得
-        Dim myProcess As Diagnostics.Process
-        myProcess = Diagnostics.Process.Start(CurDir)
+        Diagnostics.Process.Start(Application.StartupPath & "\Parts\index.html")
 
     End Sub
 
@@ -976,7 +974,7 @@ L0:     '***** エラーのあと *****
     Private Sub BtnNext_Click(sender As Object, e As EventArgs) Handles BtnNext.Click
 
         ' Skipping is offered only while used skips are below the allowance.
-        If Help < Helptimes Then
+        If Help < HelpTimes Then
             BtnThrough.Enabled = True
         Else
             BtnThrough.Enabled = False
@@ -1207,14 +1205,14 @@ L0:     '***** エラーのあと *****
     '#############################################################################
     Private Sub BtnThrough_Click(sender As Object, e As EventArgs) Handles BtnThrough.Click
 
-        ' Help is counted before the test. With Helptimes 3, the third skip shows スルー(0), and
+        ' Help is counted before the test. With HelpTimes 3, the third skip shows スルー(0), and
         ' BtnNext_Click then keeps the button disabled.
         Help += 1
 
-        If Help <= Helptimes Then
+        If Help <= HelpTimes Then
             ' The button stays disabled until BtnNext_Click re-enables it for the next step.
             BtnThrough.Enabled = False
-            BtnThrough.Text = "スルー(" & (Helptimes - Help).ToString & ")"
+            BtnThrough.Text = "スルー(" & (HelpTimes - Help).ToString & ")"
 
             ' ***** 正答が来ることの処理 *****
             CorrectAnswerHandling()
@@ -1237,11 +1235,7 @@ L0:     '***** エラーのあと *****
         Dim Remain As Integer = RightAns(Odr).Length - TxtMyAns.Text.Length
         Dim RemainMsg As String = "(残り " & CStr(Remain) & " 文字)"
 
-        Dim ColorRemain As Color
-
-        ColorRemain = Color.DodgerBlue 'ドジャーブルー
-
-        LblRemain.ForeColor = ColorRemain
+        LblRemain.ForeColor = Color.DodgerBlue 'ドジャーブルー
         LblRemain.Text = RemainMsg
 
     End Sub
@@ -1339,7 +1333,7 @@ L0:     '***** エラーのあと *****
         Dim y As Integer = Me.Top
 
         SoftwareKeyboardArg = CStr(x) & "," & CStr(y)
-        Dim myProcess As Diagnostics.Process = Diagnostics.Process.Start(Application.StartupPath & "\Parts\SKLinear.exe", SoftwareKeyboardArg)
+        Diagnostics.Process.Start(Application.StartupPath & "\Parts\SKLinear.exe", SoftwareKeyboardArg)
 
     End Sub
 
@@ -1356,7 +1350,7 @@ L0:     '***** エラーのあと *****
         Dim QSheetFileName As String = Application.StartupPath & "\Parts\Eq1Sheet.txt"
         If System.IO.File.Exists(QSheetFileName) Then
 
-            Dim sr As New IO.StreamReader(Application.StartupPath & "\Parts\Eq1Sheet.txt")
+            Dim sr As New IO.StreamReader(QSheetFileName)
             '残りの行をすべて読み込む
             Do Until sr.EndOfStream                                         ' ***** Sheet1ファイル末尾まで *****
                 Fm.Add(sr.ReadLine)                                         ' ***** 読み込み *****
