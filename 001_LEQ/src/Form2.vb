@@ -71,7 +71,7 @@ Public Class Form2
                 r(4) = AnswerList(idx)
             End If
                 dt.Rows.Add(r)
-            idx += +1
+            idx += 1
         Next
 
         DataGridView1.DataSource = dt

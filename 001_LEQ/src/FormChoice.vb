@@ -8,7 +8,7 @@ Public Class FormChoice
     ''' </summary>
     Public Course As String
 
-    Private Sub FormChoice2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormChoice_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         '-------------------------------------------
         'フォーム
         Me.Text = "１次方程式指南"

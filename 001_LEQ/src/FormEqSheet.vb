@@ -35,31 +35,31 @@ Public Class FormEqSheet
 
         Dim locX As Integer = 15
         Dim locY As Integer = 15
-        Dim XX As Integer = 0
-        Dim XY As Integer = 0
+        Dim MaxRight As Integer = 0
+        Dim MaxBottom As Integer = 0
         Dim px As Integer = locX
         Dim py As Integer = locY
-        Dim i1 As Integer = 0
+        Dim MaxWidth As Integer = 0
         For i As Integer = 0 To Fm.Count - 1
             Dim item As String = Fm(i)
             ' Labels show a full-width minus, and a click copies the text as shown.
             lbl(i).Text = item.Replace("-", "－")
             lbl(i).Location = New Point(px, py)
-            If lbl(i).Width > i1 Then i1 = lbl(i).Width
-            If lbl(i).Location.X + lbl(i).Width > XX Then XX = lbl(i).Location.X + lbl(i).Width
-            If lbl(i).Location.Y + lbl(i).Height > XY Then XY = lbl(i).Location.Y + lbl(i).Height
+            If lbl(i).Width > MaxWidth Then MaxWidth = lbl(i).Width
+            If lbl(i).Location.X + lbl(i).Width > MaxRight Then MaxRight = lbl(i).Location.X + lbl(i).Width
+            If lbl(i).Location.Y + lbl(i).Height > MaxBottom Then MaxBottom = lbl(i).Location.Y + lbl(i).Height
 
             '10段に1列追加
             If i = 9 Then
                 py = locY
-                px = i1 + 70
+                px = MaxWidth + 70
             Else
                 py = py + 30
             End If
         Next
 
         ' With a furthest right edge of 200 and bottom of 300, the sheet is 230 by 330.
-        Me.ClientSize = New Size(locX * 2 + XX, locY * 2 + XY)
+        Me.ClientSize = New Size(locX * 2 + MaxRight, locY * 2 + MaxBottom)
 
         For Each L As Label In lbl
             AddHandler L.Click, AddressOf lbl_Click
